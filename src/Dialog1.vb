@@ -1,5 +1,8 @@
 Partial Public Class Dialog1
 
+    ' The renamed tab's file, deleted only when OK is chosen.
+    Private oldFile As String
+
     Public Sub New()
         InitializeComponent()
         AddHandler OK_Button.Click, AddressOf OK_Button_Click
@@ -18,6 +21,37 @@ Partial Public Class Dialog1
         End If
         Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SaveFile(System.Windows.Forms.Application.StartupPath + "\Data\" + fileName + Form1.TabControl1.TabPages(Form1.TabControl1.SelectedIndex).Text + ".hrtf", RichTextBoxStreamType.RichText)
 
+    End Sub
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Me.Text = "新建标签" Then
+            ' The new page's editor takes the slot of the same index, set up as getHrtf does.
+            Form1.TabControl1.TabPages.Add(TextBox1.Text)
+            Dim index As Integer = Form1.TabControl1.TabCount - 1
+            Form1.rRichTextBox(index) = New RichTextBox
+            With Form1.rRichTextBox(index)
+                .Size = New System.Drawing.Size(646, 455)
+                .Location = New System.Drawing.Point(0, 1)
+                .Name = TextBox1.Text
+                .AcceptsTab = True
+                .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+                .BorderStyle = System.Windows.Forms.BorderStyle.None
+                .ContextMenuStrip = Form1.ContextMenuStrip1
+                .EnableAutoDragDrop = True
+                .ScrollBars = RichTextBoxScrollBars.Vertical
+            End With
+            Form1.TabControl1.TabPages(index).Controls.Add(Form1.rRichTextBox(index))
+            AddHandler Form1.rRichTextBox(index).SelectionChanged, AddressOf Form1.RichTextBox1_SelectionChanged
+            AddHandler Form1.rRichTextBox(index).LinkClicked, AddressOf Form1.RichTextBox1_LinkClicked
+            AddHandler Form1.rRichTextBox(index).TextChanged, AddressOf Form1.RichTextBox1_TextChanged
+            Form1.TabControl1.SelectedIndex = index
+        Else
+            If System.IO.File.Exists(oldFile) Then System.IO.File.Delete(oldFile)
+            Form1.TabControl1.SelectedTab.Text = TextBox1.Text
+        End If
+        saveHrtf()
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
@@ -41,11 +75,9 @@ Partial Public Class Dialog1
             Else
                 fileName = Form1.TabControl1.SelectedIndex.ToString
             End If
-            ' The old file is deleted on load, before OK or Cancel, and its name must follow
-            ' saveHrtf's index-padded pattern.
-            If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath + "\Data\" + fileName + Form1.TabControl1.SelectedTab.Text + ".hrtf") Then
-                System.IO.File.Delete(System.Windows.Forms.Application.StartupPath + "\Data\" + fileName + Form1.TabControl1.SelectedTab.Text + ".hrtf")
-            End If
+            ' The old file is deleted on OK, not on load, and its name must follow saveHrtf's
+            ' index-padded pattern.
+            oldFile = System.Windows.Forms.Application.StartupPath + "\Data\" + fileName + Form1.TabControl1.SelectedTab.Text + ".hrtf"
         End If
         TextBox1.SelectAll()
     End Sub

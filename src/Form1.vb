@@ -123,10 +123,14 @@ Public Class Form1
     ''' each time.
     ''' </summary>
     Private Sub ReduceMemory_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReduceMemory.Tick
-        Dim CurrentProcess As Process = Process.GetCurrentProcess()
-        CurrentProcess.MinWorkingSet = New IntPtr(5)
-        Dim NextProcess As Process = Process.GetCurrentProcess()
-        NextProcess.MinWorkingSet = New IntPtr(5)
+        Try
+            Dim CurrentProcess As Process = Process.GetCurrentProcess()
+            CurrentProcess.MinWorkingSet = New IntPtr(5)
+            Dim NextProcess As Process = Process.GetCurrentProcess()
+            NextProcess.MinWorkingSet = New IntPtr(5)
+        Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix
+            ' Mono on Linux has no working-set limits, and its setter throws.
+        End Try
     End Sub
 
     Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
@@ -165,6 +169,8 @@ Public Class Form1
         ' Every file in Data becomes a tab, not only .hrtf files. The title slicing assumes each
         ' name follows the "NNNtitle.hrtf" pattern.
         TrPages = Directory.GetFiles(Application.StartupPath & "\Data" & "\")
+        ' Tabs follow the NNN prefixes; Linux lists a folder in no set order.
+        Array.Sort(TrPages)
 
         If (TrPages.Length - 1) <> -1 Then
             For msa As Integer = 0 To TrPages.Length - 1
@@ -177,11 +183,11 @@ Public Class Form1
 
                 rRichTextBox(msa).Location = New System.Drawing.Point(0, 1)
                 Dim pagename As String
-                ' Cuts the tab title out of a "NNNtitle.hrtf" path. It skips the backslash and the
-                ' three-digit prefix (+4), and drops 8 characters (3 prefix + 5 for ".hrtf"). For
-                ' example, in "D:\N\Data\002Work.hrtf" (length 22) the last "\" is at 10, so this
-                ' reads from 14 for 22-10-8 = 4 characters and gives "Work".
-                pagename = Mid$(TrPages(msa), InStrRev(TrPages(msa), "\") + 4, Len(TrPages(msa)) - InStrRev(TrPages(msa), "\") - 8)
+                ' Cuts the tab title out of a "NNNtitle.hrtf" path. It skips the last path
+                ' separator and the three-digit prefix (+4), and drops 8 characters (3 prefix + 5 for
+                ' ".hrtf"). For example, in "D:\N\Data\002Work.hrtf" (length 22) the last "\" is at
+                ' 10, so this reads from 14 for 22-10-8 = 4 characters and gives "Work".
+                pagename = Mid$(TrPages(msa), InStrRev(TrPages(msa), Path.DirectorySeparatorChar) + 4, Len(TrPages(msa)) - InStrRev(TrPages(msa), Path.DirectorySeparatorChar) - 8)
                 rRichTextBox(msa).Name = pagename
 
                 rRichTextBox(msa).AcceptsTab = True
@@ -265,7 +271,7 @@ Public Class Form1
         rRichTextBox(TabControl1.SelectedIndex).SaveFile(Application.StartupPath & "\Data\" & msam & TabControl1.TabPages(TabControl1.SelectedIndex).Text & ".hrtf", RichTextBoxStreamType.RichText)
     End Sub
 
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         rRichTextBox(TabControl1.SelectedIndex).Focus()
     End Sub
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
@@ -472,7 +478,7 @@ Public Class Form1
     Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
 
         ' Any clipboard format at all enables Paste.
-        If Clipboard.GetDataObject().GetFormats(False).Length > 0 Then
+        If Clipboard.GetDataObject() IsNot Nothing AndAlso Clipboard.GetDataObject().GetFormats(False).Length > 0 Then
             MenuPaste.Enabled = True
         Else
             MenuPaste.Enabled = False
@@ -914,9 +920,9 @@ Public Class Form1
         End If
         Thread.Sleep(200)
 
-        ' Stops at TabCount - 2, skipping the last page. In both branches of TMenu_Del_Click_1
-        ' that is the page being removed.
-        For m As Integer = 0 To TabControl1.TabCount - 2
+        ' Skips the page being removed, the last page in both branches of TMenu_Del_Click_1. It is
+        ' still in TabPages here on Windows and already gone under Mono.
+        For m As Integer = 0 To TabControl1.TabCount - 1
 
             Dim msam As String
             If m < 10 Then
@@ -929,7 +935,7 @@ Public Class Form1
                 End If
             End If
 
-            rRichTextBox(m).SaveFile(Application.StartupPath & "\Data\" & msam & TabControl1.TabPages(m).Text & ".hrtf", RichTextBoxStreamType.RichText)
+            If TabControl1.TabPages(m) IsNot e.Control Then rRichTextBox(m).SaveFile(Application.StartupPath & "\Data\" & msam & TabControl1.TabPages(m).Text & ".hrtf", RichTextBoxStreamType.RichText)
 
 
         Next
