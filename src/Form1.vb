@@ -896,7 +896,10 @@ Public Class Form1
                     rRichTextBox(TabControl1.SelectedIndex).Rtf = rRichTextBox(TabControl1.TabCount - 1).Rtf
                     TabControl1.TabPages.Remove(TabControl1.TabPages(TabControl1.TabCount - 1))
                 Else
-                    TabControl1.TabPages.Remove(TabControl1.SelectedTab)
+                    ' Mono can't remove the selected page cleanly, so the one before it is selected
+                    ' first and then the last page goes, as in the branch above.
+                    TabControl1.SelectedIndex = TabControl1.SelectedIndex - 1
+                    TabControl1.TabPages.Remove(TabControl1.TabPages(TabControl1.TabCount - 1))
                 End If
             End If
         Else

@@ -135,10 +135,11 @@ Public Module Ui
         Loop While watch.ElapsedMilliseconds < milliseconds
     End Sub
 
+    ''' <summary>The text of a note file, less the line ends that Mono's RTF round trip adds.</summary>
     Public Function Note(ByVal file As String) As String
         Using box As New RichTextBox
             box.LoadFile(Path.Combine(DataDir, file))
-            Return box.Text
+            Return box.Text.TrimEnd(ChrW(10))
         End Using
     End Function
 
