@@ -1,5 +1,4 @@
 Imports System.Collections.Concurrent
-Imports System.Reflection
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -121,8 +120,30 @@ Public Module Ui
         LastMessage = Nothing
         WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
                  Sub(f)
-                     LastMessage = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                     LastMessage = CStr(Field(f, "msgbox_text"))
                      f.DialogResult = button
+                 End Sub)
+    End Sub
+
+    ''' <summary>A private field of one of Mono's dialogs, as the user sees it on the screen.</summary>
+    Public Function Field(ByVal owner As Object, ByVal name As String) As Object
+        Dim type = owner.GetType()
+        Do While type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing
+            type = type.BaseType
+        Loop
+        Return type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
+    End Function
+
+    ''' <summary>
+    ''' Answers the next common dialog (colour or file dialog) of type T that the program opens: answer
+    ''' fills it in and the dialog's own OK button is clicked.
+    ''' </summary>
+    Public Sub AnswerDialog(Of T As CommonDialog)(ByVal answer As Action(Of T))
+        WhenOpen(Function(f) f.GetType().Name = "DialogForm" AndAlso TypeOf Field(f, "owner") Is T,
+                 Sub(f)
+                     Dim dialog = DirectCast(Field(f, "owner"), T)
+                     answer(dialog)
+                     DirectCast(Field(dialog, If(TypeOf dialog Is ColorDialog, "okButton", "openSaveButton")), Button).PerformClick()
                  End Sub)
     End Sub
 
