@@ -56,6 +56,10 @@ Public Class Form1
 
         NotifyIcon1.Icon = Me.Icon
 
+        ' Set before getHrtf: under Mono, selecting the last viewed tab there already raises
+        ' RichTextBox1_SelectionChanged, which reads this size.
+        ToolStripComboBox2.Text = "9"
+
         ' Must run before the reads below. It fills rRichTextBox and sets SelectedIndex from
         ' LastView, and the background and URL settings index the array with that value.
         getHrtf()
@@ -68,7 +72,6 @@ Public Class Form1
         Next TheFont
 
         ToolStripComboBox1.Text = "宋体"
-        ToolStripComboBox2.Text = "9"
 
         Dim SetupDir As String
         SetupDir = Application.StartupPath & "\Setup.ini"

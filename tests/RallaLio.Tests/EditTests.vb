@@ -17,7 +17,7 @@ Public Class EditTests
     <Fact>
     Public Sub EditMenuEnablesItsItemsAndDoesTheirWork()
         Run(Sub()
-                Dim main = Start("标签1", "")
+                Dim main = Start()
                 Dim box = main.rRichTextBox(0)
                 Clipboard.Clear()
                 OpenEditMenu(main)
@@ -37,16 +37,17 @@ Public Class EditTests
                 Assert.True(main.MenuPaste.Enabled)
                 Assert.Equal("hello worldhello", box.Text.TrimEnd(ChrW(10)))
 
+                Choose(main, main.MenuTime)
+                Assert.StartsWith("hello worldhello", box.Text)
+                Assert.Contains(CStr(Today), box.Text)
+                Choose(main, main.MenuSelectAll)
+                Assert.Equal(box.TextLength, box.SelectionLength)
                 box.Select(0, 5)
                 Choose(main, main.MenuCut)
-                Assert.Equal(" worldhello", box.Text.TrimEnd(ChrW(10)))
+                Assert.StartsWith(" worldhello", box.Text)
                 Choose(main, main.MenuUndo)
                 ' Mono's own undo of a cut puts back all but its last character.
                 Assert.StartsWith("hell", box.Text)
-                Choose(main, main.MenuSelectAll)
-                Assert.Equal(box.TextLength, box.SelectionLength)
-                Choose(main, main.MenuTime)
-                Assert.Contains(CStr(Today), box.Text)
                 Choose(main, main.MenuDel)
                 Assert.Equal("", box.Text)
                 main.ContextMenuStrip1.Close()
@@ -56,8 +57,9 @@ Public Class EditTests
     <Fact>
     Public Sub FindAndReplaceWalkTheNoteBothWays()
         Run(Sub()
-                Dim main = Start("标签1", "Abc abc abc")
+                Dim main = Start()
                 Dim box = main.rRichTextBox(0)
+                box.Text = "Abc abc abc"
                 main.ToolStripButton8.PerformClick()
                 Dim find = Global.RallaLio.My.MyProject.Forms.Form2
                 find.TxtFind.Text = "abc"
@@ -98,8 +100,9 @@ Public Class EditTests
     <Fact>
     Public Sub StyleButtonsToggleOneStyleAndFollowTheSelection()
         Run(Sub()
-                Dim main = Start("标签1", "plain text")
+                Dim main = Start()
                 Dim box = main.rRichTextBox(0)
+                box.Text = "plain text"
                 box.Select(0, 5)
                 main.ToolStripButton4.PerformClick()
                 main.ToolStripButton5.PerformClick()
@@ -127,7 +130,7 @@ Public Class EditTests
     <Fact>
     Public Sub AlignmentButtonsAlignTheSelectionAndTickOnlyTheirOwn()
         Run(Sub()
-                Dim main = Start("标签1", "line")
+                Dim main = Start()
                 Dim box = main.rRichTextBox(0)
                 box.SelectAll()
                 main.ToolStripButton14.PerformClick()
@@ -168,7 +171,7 @@ Public Class EditTests
     <Fact>
     Public Sub ChineseConversionChangesOnlyTheSelection()
         Run(Sub()
-                Dim main = Start("标签1", "")
+                Dim main = Start()
                 Dim box = main.rRichTextBox(0)
                 box.Text = "甲 體育運動 发展"
                 box.Select(2, 4)
@@ -195,6 +198,8 @@ Public Class EditTests
                 Next
                 Assert.StartsWith("{\rtf", File.ReadAllText(target & ".rtf"))
                 Assert.Equal("saved words", File.ReadAllText(target & ".txt").TrimEnd())
+                File.Delete(target & ".rtf")
+                File.Delete(target & ".txt")
             End Sub)
     End Sub
 

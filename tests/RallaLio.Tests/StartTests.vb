@@ -5,8 +5,8 @@ Public Class StartTests
         Run(Sub()
                 Dim main = Start("标签1", "first note", "Work", "second note")
                 Assert.Equal({"标签1", "Work"}, main.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
-                Assert.Equal("first note", main.rRichTextBox(0).Text)
-                Assert.Equal("second note", main.rRichTextBox(1).Text)
+                Assert.Equal("first note", TextOf(main.rRichTextBox(0)))
+                Assert.Equal("second note", TextOf(main.rRichTextBox(1)))
 
                 main = Start()
                 Assert.Equal("标签1", main.TabControl1.TabPages(0).Text)
@@ -19,14 +19,14 @@ Public Class StartTests
     Public Sub TypingSavesEachTabToItsOwnFileWhileTheTimerRuns()
         Run(Sub()
                 Dim main = Start("标签1", "one", "Work", "two")
-                main.rRichTextBox(0).AppendText(" more")
+                main.rRichTextBox(0).SelectedText = "more "
                 main.TabControl1.SelectedIndex = 1
-                main.rRichTextBox(1).AppendText(" again")
+                main.rRichTextBox(1).SelectedText = "again "
                 Wait(1600)
                 Assert.True(main.Visible)
                 Assert.Equal({"000标签1.hrtf", "001Work.hrtf"}, NoteFiles())
-                Assert.Equal("one more", Note("000标签1.hrtf"))
-                Assert.Equal("two again", Note("001Work.hrtf"))
+                Assert.Equal("more one", Note("000标签1.hrtf"))
+                Assert.Equal("again two", Note("001Work.hrtf"))
             End Sub)
     End Sub
 

@@ -71,11 +71,18 @@ Public Module Ui
         File.Delete(SetupIni)
         Directory.CreateDirectory(DataDir)
         For i As Integer = 0 To titlesAndTexts.Length - 1 Step 2
-            Using note As New RichTextBox
-                note.Text = titlesAndTexts(i + 1)
-                note.SaveFile(Path.Combine(DataDir, Format(i \ 2, "000") & titlesAndTexts(i) & ".hrtf"))
-            End Using
+            SaveNote(Path.Combine(DataDir, Format(i \ 2, "000") & titlesAndTexts(i) & ".hrtf"), titlesAndTexts(i + 1))
         Next
+    End Sub
+
+    ''' <summary>Writes a note file as the program writes one: RTF from a RichTextBox, in the size typing takes.</summary>
+    Public Sub SaveNote(ByVal file As String, ByVal text As String)
+        Using note As New RichTextBox
+            ' Typed text takes the size in the toolbar, 9 at the start.
+            note.Font = New Drawing.Font(note.Font.FontFamily, 9)
+            note.Text = text
+            note.SaveFile(file, RichTextBoxStreamType.RichText)
+        End Using
     End Sub
 
     Public Sub Drop()
@@ -156,12 +163,17 @@ Public Module Ui
         Loop While watch.ElapsedMilliseconds < milliseconds
     End Sub
 
-    ''' <summary>The text of a note file, less the line ends that Mono's RTF round trip adds.</summary>
+    ''' <summary>The text of a note file.</summary>
     Public Function Note(ByVal file As String) As String
         Using box As New RichTextBox
             box.LoadFile(Path.Combine(DataDir, file))
-            Return box.Text.TrimEnd(ChrW(10))
+            Return TextOf(box)
         End Using
+    End Function
+
+    ''' <summary>A note's text, less the line end that Mono adds for the last \par of loaded RTF.</summary>
+    Public Function TextOf(ByVal box As RichTextBox) As String
+        Return box.Text.TrimEnd(ChrW(10))
     End Function
 
     Public Function NoteFiles() As String()
