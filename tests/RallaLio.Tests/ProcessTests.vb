@@ -49,13 +49,13 @@ Public Class ProcessTests
 
     ''' <summary>The line of wmctrl -lG for the window with that title, once it is on the screen.</summary>
     Private Shared Function WaitForWindow(ByVal title As String) As String()
+        Dim find = Function() Tool("wmctrl", "-lG").Split(ChrW(10)).FirstOrDefault(Function(l) l.EndsWith(" " & title))
         For tries As Integer = 1 To 150
-            For Each line In Tool("wmctrl", "-lG").Split(ChrW(10))
-                If line.EndsWith(" " & title) Then
-                    Thread.Sleep(1500)
-                    Return Tool("wmctrl", "-lG").Split(ChrW(10)).First(Function(l) l.EndsWith(" " & title)).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
-                End If
-            Next
+            If find() IsNot Nothing Then
+                ' Its place and size are read once the window has settled.
+                Thread.Sleep(1500)
+                Return find().Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+            End If
             Thread.Sleep(200)
         Next
         Throw New TimeoutException(title & " is not among: " & Tool("wmctrl", "-l"))
@@ -73,10 +73,13 @@ Public Class ProcessTests
         Directory.Delete(folder, True)
     End Sub
 
-    Private Shared Function Setting(ByVal folder As String, ByVal key As String) As String
-        Dim line = IO.File.ReadAllLines(Path.Combine(folder, "Setup.ini")).FirstOrDefault(Function(l) l.StartsWith(key & "="))
-        Return If(line Is Nothing, Nothing, line.Substring(key.Length + 1))
+    ''' <summary>The values of the keys in the copy's Setup.ini, Nothing for a key it lacks.</summary>
+    Private Shared Function Settings(ByVal folder As String, ByVal ParamArray keys() As String) As String()
+        Dim lines = IO.File.ReadAllLines(Path.Combine(folder, "Setup.ini"))
+        Return keys.Select(Function(key) lines.Where(Function(l) l.StartsWith(key & "=")).Select(Function(l) l.Substring(key.Length + 1)).FirstOrDefault()).ToArray()
     End Function
+
+    Private Shared ReadOnly ClosingKeys() As String = {"Width", "Height", "Left", "Top", "Alpha", "LastView", "BKColorR", "BKColorG", "BKColorB"}
 
     <Fact>
     Public Sub ASecondCopyRefusesToStart()
@@ -108,7 +111,7 @@ Public Class ProcessTests
             Thread.Sleep(1000)
             Dim moved = WaitForWindow(MainTitle)
             CloseWindow(moved, program)
-            Dim saved = {"Width", "Height", "Left", "Top", "Alpha", "LastView", "BKColorR", "BKColorG", "BKColorB"}.Select(Function(key) Setting(folder, key)).ToArray()
+            Dim saved = Settings(folder, ClosingKeys)
             Assert.Equal({"0.7", "1", "200", "220", "240"}, saved.Skip(4))
             Assert.NotEqual("670", saved(0))
 
@@ -119,7 +122,7 @@ Public Class ProcessTests
             Assert.InRange(CInt(window(2)) - CInt(moved(2)), -30, 30)
             Assert.InRange(CInt(window(3)) - CInt(moved(3)), -30, 30)
             CloseWindow(window, program)
-            Dim again = {"Width", "Height", "Left", "Top", "Alpha", "LastView", "BKColorR", "BKColorG", "BKColorB"}.Select(Function(key) Setting(folder, key)).ToArray()
+            Dim again = Settings(folder, ClosingKeys)
             Assert.Equal(saved.Take(2).Concat(saved.Skip(4)), again.Take(2).Concat(again.Skip(4)))
         Finally
             Remove(folder)
@@ -156,11 +159,11 @@ Public Class ProcessTests
             Assert.Equal({"000标签1.hrtf"}, Directory.GetFiles(Path.Combine(folder, "Data")).Select(Function(f) Path.GetFileName(f)))
             Tool("wmctrl", "-i -c " & window(0))
             For tries As Integer = 1 To 75
-                If Setting(folder, "Width") IsNot Nothing Then Exit For
+                If Settings(folder, "Width")(0) IsNot Nothing Then Exit For
                 Thread.Sleep(200)
             Next
-            Assert.Equal("670", Setting(folder, "Width"))
-            Assert.Null(Setting(folder, "TopMost"))
+            Assert.Equal("670", Settings(folder, "Width")(0))
+            Assert.Null(Settings(folder, "TopMost")(0))
         Finally
             Remove(folder)
         End Try
