@@ -42,6 +42,10 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        ' Mono raises Load again whenever the window is recreated (notifyHide and notifyShow set
+        ' ShowInTaskbar); the form is set up only once, as on Windows.
+        If ReduceMemory IsNot Nothing Then Exit Sub
+
         ' Created in code rather than by the designer. The WithEvents field lets ReduceMemory_Tick
         ' bind to it with Handles.
         ReduceMemory = New System.Windows.Forms.Timer

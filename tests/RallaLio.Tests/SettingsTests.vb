@@ -1,4 +1,4 @@
-Imports System.Net
+﻿Imports System.Net
 Imports System.Net.Sockets
 
 Public Class SettingsTests
@@ -66,7 +66,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub MinimisingHidesToTheTrayAndAClickOnTheIconRestores()
         Run(Sub()
-                Dim main = Start("标签1", "")
+                Dim main = Start("Alpha", "one", "Beta", "two")
                 main.WindowState = FormWindowState.Minimized
                 Wait(300)
                 Assert.False(main.Visible)
@@ -79,6 +79,14 @@ Public Class SettingsTests
                 Assert.True(main.Visible)
                 Assert.Equal(FormWindowState.Normal, main.WindowState)
                 Assert.False(main.NotifyIcon1.Visible)
+                ' Under Mono the round trip recreates the window, which raises Load again.
+                Assert.Equal({"Alpha", "Beta"}, main.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+                main.TabControl1.SelectedIndex = 0
+                Dim shown = DirectCast(main.TabControl1.SelectedTab.Controls(0), RichTextBox)
+                shown.Select(0, 0)
+                shown.SelectedText = "more "
+                Assert.Equal("more one", Note("000Alpha.hrtf"))
+                Assert.Equal("two", Note("001Beta.hrtf"))
             End Sub)
     End Sub
 
