@@ -363,9 +363,12 @@ Public Class Form1
                 ToolStripComboBox1.Text = rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Name
                 ToolStripComboBox2.Text = rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Size
 
-                ' Every selection change reapplies the font from the two combo boxes. The size
-                ' passes through CInt, so a fractional size is rounded to a whole number.
-                rRichTextBox(TabControl1.SelectedIndex).SelectionFont = New Font(ToolStripComboBox1.Text, CInt(ToolStripComboBox2.Text), rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Style)
+                ' Every selection change sets the font from the two combo boxes, but only where it
+                ' differs from the selection's: Mono's RichTextBox breaks a loaded document when an
+                ' unchanged font is assigned. The size passes through CInt, so a fractional size is
+                ' rounded to a whole number.
+                Dim f As New Font(ToolStripComboBox1.Text, CInt(ToolStripComboBox2.Text), rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Style)
+                If Not f.Equals(rRichTextBox(TabControl1.SelectedIndex).SelectionFont) Then rRichTextBox(TabControl1.SelectedIndex).SelectionFont = f
 
             End If
         End If

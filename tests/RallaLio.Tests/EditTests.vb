@@ -1,4 +1,4 @@
-Imports System.Drawing
+﻿Imports System.Drawing
 
 Public Class EditTests
 
@@ -124,6 +124,39 @@ Public Class EditTests
                 box.Select(1, 2)
                 Assert.Equal(FontFamily.GenericMonospace.Name, main.ToolStripComboBox1.Text)
                 Assert.Equal("14", main.ToolStripComboBox2.Text)
+            End Sub)
+    End Sub
+
+    ''' <summary>Presses and releases the left button on the note, as a click or a double-click does.</summary>
+    Private Shared Sub Click(ByVal box As RichTextBox, ByVal clicks As Integer, ByVal at As Point)
+        For Each press In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(press, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New MouseEventArgs(MouseButtons.Left, clicks, at.X + 3, at.Y + 3, 0)})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub StyleButtonsStillWorkAfterClicksInANoteLoadedAtStart()
+        Run(Sub()
+                Prepare()
+                ' As the program saves "abc", Enter, "defgh" typed into a new note.
+                File.WriteAllText(Path.Combine(DataDir, "000标签1.hrtf"), "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil DejaVu Sans;}}\pard\f0\fs16 a\fs18 bc\par defgh\par}")
+                Dim main = Show()
+                Dim box = main.rRichTextBox(0)
+                Dim endOfLine1 = New Point(200, box.GetPositionFromCharIndex(0).Y), endOfLine2 = New Point(200, box.GetPositionFromCharIndex(4).Y)
+                For Each place In {endOfLine1, endOfLine2, endOfLine1}
+                    Click(box, 1, place)
+                Next
+                Click(box, 1, box.GetPositionFromCharIndex(1))
+                Click(box, 2, box.GetPositionFromCharIndex(1))
+                main.ToolStripButton4.PerformClick()
+                ' Under Mono a change of format alone raises no TextChanged, so a keystroke saves it.
+                box.Select(box.TextLength, 0)
+                box.SelectedText = "!"
+                Using saved As New RichTextBox
+                    saved.LoadFile(Path.Combine(DataDir, "000标签1.hrtf"))
+                    saved.Select(0, 3)
+                    Assert.True(saved.SelectionFont.Bold)
+                End Using
             End Sub)
     End Sub
 
