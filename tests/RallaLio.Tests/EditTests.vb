@@ -114,7 +114,7 @@ Public Class EditTests
 
                 main.ToolStripComboBox1.Text = FontFamily.GenericMonospace.Name
                 main.ToolStripComboBox2.Text = "14"
-                GetType(ToolStripComboBox).GetMethod("OnDropDownClosed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.ToolStripComboBox2, {EventArgs.Empty})
+                Raise(main.ToolStripComboBox2, "OnDropDownClosed", EventArgs.Empty)
                 Assert.Equal(FontFamily.GenericMonospace.Name, box.SelectionFont.Name)
                 Assert.Equal(14, box.SelectionFont.Size)
 
@@ -130,7 +130,7 @@ Public Class EditTests
     ''' <summary>Presses and releases the left button on the note, as a click or a double-click does.</summary>
     Private Shared Sub Click(ByVal box As RichTextBox, ByVal clicks As Integer, ByVal at As Point)
         For Each press In {"OnMouseDown", "OnMouseUp"}
-            GetType(Control).GetMethod(press, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New MouseEventArgs(MouseButtons.Left, clicks, at.X + 3, at.Y + 3, 0)})
+            Raise(box, press, New MouseEventArgs(MouseButtons.Left, clicks, at.X + 3, at.Y + 3, 0))
         Next
     End Sub
 

@@ -74,13 +74,13 @@ Public Class SettingsTests
                 Assert.Equal("系统运行时间", main.NotifyIcon1.BalloonTipTitle)
                 Assert.Matches("^您的计算机已运行:\d+小时\d+分钟$", main.NotifyIcon1.BalloonTipText)
 
-                GetType(NotifyIcon).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.NotifyIcon1, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                Raise(main.NotifyIcon1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                 Wait(300)
                 Assert.True(main.Visible)
                 Assert.Equal(FormWindowState.Normal, main.WindowState)
                 Assert.False(main.NotifyIcon1.Visible)
                 ' Under Mono the round trip recreates the window, which raises Load again.
-                Assert.Equal({"Alpha", "Beta"}, main.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+                Assert.Equal({"Alpha", "Beta"}, TabTitles(main))
                 main.TabControl1.SelectedIndex = 0
                 Dim shown = DirectCast(main.TabControl1.SelectedTab.Controls(0), RichTextBox)
                 shown.Select(0, 0)

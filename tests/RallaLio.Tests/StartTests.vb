@@ -4,7 +4,7 @@ Public Class StartTests
     Public Sub LoadsOneTabPerNoteOrAFirstEmptyTab()
         Run(Sub()
                 Dim main = Start("标签1", "first note", "Work", "second note")
-                Assert.Equal({"标签1", "Work"}, main.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+                Assert.Equal({"标签1", "Work"}, TabTitles(main))
                 Assert.Equal("first note", TextOf(main.rRichTextBox(0)))
                 Assert.Equal("second note", TextOf(main.rRichTextBox(1)))
 

@@ -54,7 +54,7 @@ Public Class TabTests
                 main.TabControl1.SelectedIndex = 1
                 Answer(DialogResult.Yes)
                 main.TMenu_Del.PerformClick()
-                Assert.Equal({"A", "C"}, main.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+                Assert.Equal({"A", "C"}, TabTitles(main))
                 Assert.Equal({"000A.hrtf", "001C.hrtf"}, NoteFiles())
                 Assert.Equal("three", Note("001C.hrtf"))
 

@@ -141,6 +141,15 @@ Public Module Ui
         Return type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
     End Function
 
+    ''' <summary>Raises an event through the control's own protected On... method, as a user's action does.</summary>
+    Public Sub Raise(ByVal owner As Object, ByVal method As String, ByVal args As EventArgs)
+        owner.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(owner, {args})
+    End Sub
+
+    Public Function TabTitles(ByVal main As Global.RallaLio.Form1) As String()
+        Return main.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray()
+    End Function
+
     ''' <summary>
     ''' Answers the next common dialog (colour or file dialog) of type T that the program opens: answer
     ''' fills it in and the dialog's own OK button is clicked.
