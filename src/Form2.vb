@@ -45,6 +45,9 @@ Public Class Form2
         Dim desc As String
         Dim desc2 As String
 
+        ' A backward find that ends at the start of the text leaves i at 0, and Mid starts at 1.
+        If RadioButton2.Checked = True And i = 0 Then i = 1
+
         If CheckBox1.Checked = True Then
             Select Case RadioButton2.Checked
                 Case True
@@ -82,26 +85,33 @@ Public Class Form2
     Private Sub BtReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtReplace.Click
         If Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectionLength > 0 Then
             If CheckBox1.Checked = True Then
-                ' With start 1 and count 1, the first occurrence of the selected text in the
-                ' document is replaced. Then the next match is selected.
-                Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text = Replace(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText, TxtReplace.Text, 1, 1, CompareMethod.Binary)
+                ' A selection that is the search term, as Find selects it, is replaced in place, so
+                ' the rest of the document keeps its text and formatting. Then the next match is
+                ' selected.
+                If StrComp(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText, TxtFind.Text, CompareMethod.Binary) = 0 Then Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText = TxtReplace.Text
             Else
-                Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text = Replace(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText, TxtReplace.Text, 1, 1, CompareMethod.Text)
+                If StrComp(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText, TxtFind.Text, CompareMethod.Text) = 0 Then Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText = TxtReplace.Text
             End If
         End If
         BtFind_Click(sender, e)
     End Sub
 
     Private Sub BtReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtReplaceAll.Click
-        ' A nonzero selection afterwards means a match exists, and count -1 replaces every
-        ' occurrence.
+        ' A selection that is the search term afterwards means a match exists, whether Find
+        ' selected it or it was selected before. Then every occurrence is selected and replaced
+        ' in place, so the document keeps its formatting.
         BtFind_Click(sender, e)
-        If Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectionLength > 0 Then
-            If CheckBox1.Checked = True Then
-                Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text = Replace(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText, TxtReplace.Text, 1, -1, CompareMethod.Binary)
-            Else
-                Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text = Replace(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SelectedText, TxtReplace.Text, 1, -1, CompareMethod.Text)
-            End If
+        Dim box As RichTextBox = Form1.rRichTextBox(Form1.TabControl1.SelectedIndex)
+        Dim word As String = box.SelectedText
+        Dim method As CompareMethod = CompareMethod.Text
+        If CheckBox1.Checked = True Then method = CompareMethod.Binary
+        If StrComp(word, TxtFind.Text, method) = 0 Then
+            Dim at As Integer = InStr(box.Text, word, method)
+            Do While at > 0
+                box.Select(at - 1, Len(word))
+                box.SelectedText = TxtReplace.Text
+                at = InStr(at + Len(TxtReplace.Text), box.Text, word, method)
+            Loop
         End If
     End Sub
 

@@ -94,6 +94,42 @@ Public Class EditTests
                 find.BtReplaceAll.PerformClick()
                 Assert.Equal("Abc xyz Q", box.Text)
                 find.BtCancel.PerformClick()
+
+                ' Replace takes the match that Find selected, both replaces leave other text and its
+                ' bold as they were, and a selection that is not the term is never replaced.
+                box.Text = "abc abc abc end"
+                box.Select(12, 3)
+                main.ToolStripButton4.PerformClick()
+                main.ToolStripButton8.PerformClick()
+                find = Global.RallaLio.My.MyProject.Forms.Form2
+                find.TxtFind.Text = "abc"
+                find.TxtReplace.Text = "X"
+                find.BtFind.PerformClick()
+                find.BtFind.PerformClick()
+                find.BtReplace.PerformClick()
+                Assert.Equal("abc X abc end", box.Text)
+                find.TxtFind.Text = "zzz"
+                For Each button In {find.BtReplace, find.BtReplaceAll}
+                    box.Select(0, 3)
+                    Answer(DialogResult.OK)
+                    button.PerformClick()
+                    Assert.Equal("abc X abc end", box.Text)
+                Next
+                find.TxtFind.Text = "abc"
+                find.BtReplaceAll.PerformClick()
+                Assert.Equal("X X X end", box.Text)
+                box.Select(7, 3)
+                Assert.True(box.SelectionFont.Bold)
+
+                ' A forward find right after a backward one has found a one-character term at the start.
+                find.TxtFind.Text = "X"
+                find.RadioButton1.Checked = True
+                find.BtFind.PerformClick()
+                Assert.Equal(0, box.SelectionStart)
+                find.RadioButton2.Checked = True
+                find.BtFind.PerformClick()
+                Assert.Equal(0, box.SelectionStart)
+                find.BtCancel.PerformClick()
             End Sub)
     End Sub
 
