@@ -145,10 +145,13 @@ Public Class Form1
         Dim SetupDir As String
         SetupDir = Application.StartupPath & "\Setup.ini"
 
-        WriteINI("ZalraTec", "Width", Me.Width, SetupDir)
-        WriteINI("ZalraTec", "Height", Me.Height, SetupDir)
-        WriteINI("ZalraTec", "Left", Me.Left, SetupDir)
-        WriteINI("ZalraTec", "Top", Me.Top, SetupDir)
+        ' Closed while minimised to the tray, the form has the minimised place and size; the
+        ' normal ones are saved instead.
+        Dim place As Rectangle = If(Me.WindowState = FormWindowState.Minimized, Me.RestoreBounds, Me.Bounds)
+        WriteINI("ZalraTec", "Width", place.Width, SetupDir)
+        WriteINI("ZalraTec", "Height", place.Height, SetupDir)
+        WriteINI("ZalraTec", "Left", place.Left, SetupDir)
+        WriteINI("ZalraTec", "Top", place.Top, SetupDir)
         WriteINI("ZalraTec", "Alpha", Me.Opacity, SetupDir)
         ' Stores the selected tab so getHrtf can reopen it next start.
         WriteINI("ZalraTec", "LastView", TabControl1.SelectedIndex, SetupDir)
@@ -365,9 +368,9 @@ Public Class Form1
 
                 ' Every selection change sets the font from the two combo boxes, but only where it
                 ' differs from the selection's: Mono's RichTextBox breaks a loaded document when an
-                ' unchanged font is assigned. The size passes through CInt, so a fractional size is
-                ' rounded to a whole number.
-                Dim f As New Font(ToolStripComboBox1.Text, CInt(ToolStripComboBox2.Text), rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Style)
+                ' unchanged font is assigned. The size is the selection's own, as the size list holds
+                ' whole sizes only and keeps its last one for a size such as 10.5.
+                Dim f As New Font(ToolStripComboBox1.Text, rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Size, rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Style)
                 If Not f.Equals(rRichTextBox(TabControl1.SelectedIndex).SelectionFont) Then rRichTextBox(TabControl1.SelectedIndex).SelectionFont = f
 
             End If
@@ -728,9 +731,11 @@ Public Class Form1
             Dim response As HttpWebResponse = request.GetResponse
             Dim reader As StreamReader = New StreamReader(response.GetResponseStream, System.Text.Encoding.Default)
             Dim html As String = reader.ReadToEnd
+            response.Close()
 
             ' The "<title>" marker is 7 characters long, so +7 starts just after it. The version
-            ' is the text between that point and endPos.
+            ' is the text between that point and endPos. A page without the markers gives Mid a
+            ' negative length, and is caught below as a check that could not be made.
             Dim startPos As Integer = InStr(html, "<title>") + 7
             Dim endPos As Integer = InStr(html, "_sample个人空间")
             Dim title As String = Mid(html, startPos, endPos - startPos)
@@ -742,8 +747,7 @@ Public Class Form1
                 MsgBox("检测到更新版本,前去下载吧!", MsgBoxStyle.Information, "检查更新")
                 Process.Start("http://update.example/notepad.html")
             End If
-        Catch exp As System.Net.WebException
-            ' Only WebException is caught here.
+        Catch exp As Exception When TypeOf exp Is System.Net.WebException Or TypeOf exp Is ArgumentException
             MessageBox.Show("您的网络已断开,无法检查更新!", "网络检测", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
@@ -774,9 +778,10 @@ Public Class Form1
         ' restore it.
         If Me.WindowState = FormWindowState.Minimized Then
             Me.notifyHide()
-            ' TickCount is milliseconds since boot, so this gives seconds. For example, 9000 s
-            ' shows as 9000 \ 3600 = 2 hours and (9000 Mod 3600) \ 60 = 30 minutes.
-            Dim time As Integer = Environment.TickCount() / 1000
+            ' TickCount is milliseconds since boot, read here as unsigned (it turns negative after
+            ' 24.9 days), so this gives seconds. For example, 9000 s shows as 9000 \ 3600 = 2 hours
+            ' and (9000 Mod 3600) \ 60 = 30 minutes.
+            Dim time As Integer = (Environment.TickCount() And &HFFFFFFFFL) / 1000
             Me.NotifyIcon1.BalloonTipTitle = "系统运行时间"
             Me.NotifyIcon1.BalloonTipText = "您的计算机已运行:" & time \ 3600 & "小时" & (time Mod 3600) \ 60 & "分钟"
             Me.NotifyIcon1.ShowBalloonTip(4000)

@@ -160,6 +160,13 @@ Public Class EditTests
                 box.Select(1, 2)
                 Assert.Equal(FontFamily.GenericMonospace.Name, main.ToolStripComboBox1.Text)
                 Assert.Equal("14", main.ToolStripComboBox2.Text)
+
+                ' A size that the list lacks, as in a note saved in 10.5 pt, stays when part of it is selected.
+                box.Select(0, 5)
+                box.SelectionFont = New Font(box.SelectionFont.FontFamily, 10.5F)
+                box.Select(7, 2)
+                box.Select(1, 2)
+                Assert.Equal(10.5F, box.SelectionFont.Size)
             End Sub)
     End Sub
 

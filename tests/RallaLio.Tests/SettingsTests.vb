@@ -123,6 +123,12 @@ Public Class SettingsTests
                     main.TMenu_update.PerformClick()
                     Assert.Equal("暂未更新,已是最新版本,感谢您的支持!", LastMessage)
 
+                    ' A page without the version's end marker can't be checked.
+                    File.WriteAllText(page, "<html><head><title>Not Found</title></head></html>")
+                    Answer(DialogResult.OK)
+                    main.TMenu_update.PerformClick()
+                    Assert.Equal("您的网络已断开,无法检查更新!", LastMessage)
+
                     File.WriteAllText(page, "<html><head><title>华联多页面记事本2.0_sample个人空间</title></head></html>")
                     Answer(DialogResult.OK)
                     ' After the message the handler asks the system to open the page, which Mono 6.8 can't.
