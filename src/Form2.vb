@@ -97,15 +97,15 @@ Public Class Form2
     End Sub
 
     Private Sub BtReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtReplaceAll.Click
-        ' A selection that is the search term afterwards means a match exists, whether Find
-        ' selected it or it was selected before. Then every occurrence is selected and replaced
-        ' in place, so the document keeps its formatting.
+        ' A nonzero selection that is the search term afterwards means a match exists, whether
+        ' Find selected it or it was selected before; an empty term selects nothing. Then every
+        ' occurrence is selected and replaced in place, so the document keeps its formatting.
         BtFind_Click(sender, e)
         Dim box As RichTextBox = Form1.rRichTextBox(Form1.TabControl1.SelectedIndex)
         Dim word As String = box.SelectedText
         Dim method As CompareMethod = CompareMethod.Text
         If CheckBox1.Checked = True Then method = CompareMethod.Binary
-        If StrComp(word, TxtFind.Text, method) = 0 Then
+        If box.SelectionLength > 0 And StrComp(word, TxtFind.Text, method) = 0 Then
             Dim at As Integer = InStr(box.Text, word, method)
             Do While at > 0
                 box.Select(at - 1, Len(word))

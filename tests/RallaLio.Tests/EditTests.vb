@@ -129,6 +129,12 @@ Public Class EditTests
                 find.RadioButton2.Checked = True
                 find.BtFind.PerformClick()
                 Assert.Equal(0, box.SelectionStart)
+
+                ' With the find field empty and a replacement typed, Replace All leaves the note alone.
+                find.TxtFind.Text = ""
+                find.TxtReplace.Text = "x"
+                find.BtReplaceAll.PerformClick()
+                Assert.Equal("X X X end", box.Text)
                 find.BtCancel.PerformClick()
             End Sub)
     End Sub
