@@ -9,17 +9,17 @@ Partial Public Class Dialog1
     End Sub
 
     Private Sub saveHrtf()
-        Dim fileName As String
+        Dim prefix As String
 
         ' Pads the index to three digits, e.g. tab 7 named "Notes" saves as "007Notes.hrtf".
         If Form1.TabControl1.SelectedIndex < 10 Then
-            fileName = "00" & Form1.TabControl1.SelectedIndex
+            prefix = "00" & Form1.TabControl1.SelectedIndex
         ElseIf Form1.TabControl1.SelectedIndex >= 10 And Form1.TabControl1.SelectedIndex < 100 Then
-            fileName = "0" & Form1.TabControl1.SelectedIndex
+            prefix = "0" & Form1.TabControl1.SelectedIndex
         Else
-            fileName = Form1.TabControl1.SelectedIndex.ToString
+            prefix = Form1.TabControl1.SelectedIndex.ToString
         End If
-        Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SaveFile(System.Windows.Forms.Application.StartupPath + "\Data\" + fileName + Form1.TabControl1.TabPages(Form1.TabControl1.SelectedIndex).Text + ".hrtf", RichTextBoxStreamType.RichText)
+        Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).SaveFile(System.Windows.Forms.Application.StartupPath + "\Data\" + prefix + Form1.TabControl1.TabPages(Form1.TabControl1.SelectedIndex).Text + ".hrtf", RichTextBoxStreamType.RichText)
 
     End Sub
 
@@ -60,7 +60,7 @@ Partial Public Class Dialog1
     End Sub
 
     Private Sub Dialog1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim fileName As String
+        Dim prefix As String
         ' The title picks the mode: the designer title means a new tab, and any other title means
         ' renaming the selected tab.
         If Me.Text = "新建标签" Then
@@ -69,15 +69,15 @@ Partial Public Class Dialog1
         Else
             TextBox1.Text = Form1.TabControl1.SelectedTab.Text
             If Form1.TabControl1.SelectedIndex < 10 Then
-                fileName = "00" & Form1.TabControl1.SelectedIndex
+                prefix = "00" & Form1.TabControl1.SelectedIndex
             ElseIf Form1.TabControl1.SelectedIndex >= 10 And Form1.TabControl1.SelectedIndex < 100 Then
-                fileName = "0" & Form1.TabControl1.SelectedIndex
+                prefix = "0" & Form1.TabControl1.SelectedIndex
             Else
-                fileName = Form1.TabControl1.SelectedIndex.ToString
+                prefix = Form1.TabControl1.SelectedIndex.ToString
             End If
             ' The old file is deleted on OK, not on load, and its name must follow saveHrtf's
             ' index-padded pattern.
-            oldFile = System.Windows.Forms.Application.StartupPath + "\Data\" + fileName + Form1.TabControl1.SelectedTab.Text + ".hrtf"
+            oldFile = System.Windows.Forms.Application.StartupPath + "\Data\" + prefix + Form1.TabControl1.SelectedTab.Text + ".hrtf"
         End If
         TextBox1.SelectAll()
     End Sub

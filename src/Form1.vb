@@ -170,7 +170,7 @@ Public Class Form1
     End Sub
 
     Private Sub getHrtf()
-        Dim TrPages() As String
+        Dim noteFiles() As String
 
         If Directory.Exists(Application.StartupPath & "\Data") = False Then
             Directory.CreateDirectory(Application.StartupPath & "\Data")
@@ -178,46 +178,46 @@ Public Class Form1
 
         ' Every file in Data becomes a tab, not only .hrtf files. The title slicing assumes each
         ' name follows the "NNNtitle.hrtf" pattern.
-        TrPages = Directory.GetFiles(Application.StartupPath & "\Data" & "\")
+        noteFiles = Directory.GetFiles(Application.StartupPath & "\Data" & "\")
         ' Tabs follow the NNN prefixes; Linux lists a folder in no set order.
-        Array.Sort(TrPages)
+        Array.Sort(noteFiles)
 
-        If (TrPages.Length - 1) <> -1 Then
-            For msa As Integer = 0 To TrPages.Length - 1
+        If (noteFiles.Length - 1) <> -1 Then
+            For index As Integer = 0 To noteFiles.Length - 1
 
                 Dim page1 As New RichTextBox
-                rRichTextBox(msa) = page1
+                rRichTextBox(index) = page1
                 ' Combined with the anchor on all four sides below, the box grows with its tab
                 ' page.
-                rRichTextBox(msa).Size = New System.Drawing.Size(646, 455)
+                rRichTextBox(index).Size = New System.Drawing.Size(646, 455)
 
-                rRichTextBox(msa).Location = New System.Drawing.Point(0, 1)
+                rRichTextBox(index).Location = New System.Drawing.Point(0, 1)
                 Dim pagename As String
                 ' Cuts the tab title out of a "NNNtitle.hrtf" path. It skips the last path
                 ' separator and the three-digit prefix (+4), and drops 8 characters (3 prefix + 5 for
                 ' ".hrtf"). For example, in "D:\N\Data\002Work.hrtf" (length 22) the last "\" is at
                 ' 10, so this reads from 14 for 22-10-8 = 4 characters and gives "Work".
-                pagename = Mid$(TrPages(msa), InStrRev(TrPages(msa), Path.DirectorySeparatorChar) + 4, Len(TrPages(msa)) - InStrRev(TrPages(msa), Path.DirectorySeparatorChar) - 8)
-                rRichTextBox(msa).Name = pagename
+                pagename = Mid$(noteFiles(index), InStrRev(noteFiles(index), Path.DirectorySeparatorChar) + 4, Len(noteFiles(index)) - InStrRev(noteFiles(index), Path.DirectorySeparatorChar) - 8)
+                rRichTextBox(index).Name = pagename
 
-                rRichTextBox(msa).AcceptsTab = True
-                rRichTextBox(msa).Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-                rRichTextBox(msa).BorderStyle = System.Windows.Forms.BorderStyle.None
-                rRichTextBox(msa).ContextMenuStrip = Me.ContextMenuStrip1
-                rRichTextBox(msa).EnableAutoDragDrop = True
-                rRichTextBox(msa).ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
+                rRichTextBox(index).AcceptsTab = True
+                rRichTextBox(index).Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+                rRichTextBox(index).BorderStyle = System.Windows.Forms.BorderStyle.None
+                rRichTextBox(index).ContextMenuStrip = Me.ContextMenuStrip1
+                rRichTextBox(index).EnableAutoDragDrop = True
+                rRichTextBox(index).ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
 
                 TabControl1.TabPages.Add(pagename)
-                ' Pages are added in the same order as the array slots, so TabPages(msa) is the
-                ' page just added for rRichTextBox(msa).
-                TabControl1.TabPages(msa).Controls.Add(rRichTextBox(msa))
-                rRichTextBox(msa).LoadFile(TrPages(msa))
+                ' Pages are added in the same order as the array slots, so TabPages(index) is the
+                ' page just added for rRichTextBox(index).
+                TabControl1.TabPages(index).Controls.Add(rRichTextBox(index))
+                rRichTextBox(index).LoadFile(noteFiles(index))
 
                 ' Handlers are attached only after LoadFile, so loading a note does not trigger
                 ' the autosave in RichTextBox1_TextChanged.
-                AddHandler rRichTextBox(msa).SelectionChanged, AddressOf RichTextBox1_SelectionChanged
-                AddHandler rRichTextBox(msa).LinkClicked, AddressOf RichTextBox1_LinkClicked
-                AddHandler rRichTextBox(msa).TextChanged, AddressOf RichTextBox1_TextChanged
+                AddHandler rRichTextBox(index).SelectionChanged, AddressOf RichTextBox1_SelectionChanged
+                AddHandler rRichTextBox(index).LinkClicked, AddressOf RichTextBox1_LinkClicked
+                AddHandler rRichTextBox(index).TextChanged, AddressOf RichTextBox1_TextChanged
 
             Next
         Else
@@ -256,7 +256,7 @@ Public Class Form1
     End Sub
 
     Public Sub RichTextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim msam As String
+        Dim prefix As String
 
         If Directory.Exists(Application.StartupPath & "\Data") = False Then
             Directory.CreateDirectory(Application.StartupPath & "\Data")
@@ -266,19 +266,19 @@ Public Class Form1
         ' gives "042" and 120 gives "120". From 1000 on, the prefix becomes four digits and no
         ' longer matches the fixed +4/-8 slicing.
         If TabControl1.SelectedIndex < 10 Then
-            msam = "00" & TabControl1.SelectedIndex
+            prefix = "00" & TabControl1.SelectedIndex
         Else
             If TabControl1.SelectedIndex >= 10 And TabControl1.SelectedIndex < 100 Then
-                msam = "0" & TabControl1.SelectedIndex
+                prefix = "0" & TabControl1.SelectedIndex
             Else
-                msam = TabControl1.SelectedIndex
+                prefix = TabControl1.SelectedIndex
             End If
         End If
 
         ' Always saves the selected tab's box, whichever box raised the event, so the index
         ' rRichTextBox(i) must stay equal to the tab index. The file name carries both the
         ' position and the tab title.
-        rRichTextBox(TabControl1.SelectedIndex).SaveFile(Application.StartupPath & "\Data\" & msam & TabControl1.TabPages(TabControl1.SelectedIndex).Text & ".hrtf", RichTextBoxStreamType.RichText)
+        rRichTextBox(TabControl1.SelectedIndex).SaveFile(Application.StartupPath & "\Data\" & prefix & TabControl1.TabPages(TabControl1.SelectedIndex).Text & ".hrtf", RichTextBoxStreamType.RichText)
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
@@ -942,18 +942,18 @@ Public Class Form1
         ' still in TabPages here on Windows and already gone under Mono.
         For m As Integer = 0 To TabControl1.TabCount - 1
 
-            Dim msam As String
+            Dim prefix As String
             If m < 10 Then
-                msam = "00" & m
+                prefix = "00" & m
             Else
                 If m >= 10 And m < 100 Then
-                    msam = "0" & m
+                    prefix = "0" & m
                 Else
-                    msam = m
+                    prefix = m
                 End If
             End If
 
-            If TabControl1.TabPages(m) IsNot e.Control Then rRichTextBox(m).SaveFile(Application.StartupPath & "\Data\" & msam & TabControl1.TabPages(m).Text & ".hrtf", RichTextBoxStreamType.RichText)
+            If TabControl1.TabPages(m) IsNot e.Control Then rRichTextBox(m).SaveFile(Application.StartupPath & "\Data\" & prefix & TabControl1.TabPages(m).Text & ".hrtf", RichTextBoxStreamType.RichText)
 
 
         Next
