@@ -14,12 +14,12 @@ Public Class Form1
     ''' <summary>
     ''' Reads one key from an INI file, returning lpDefault when the key or file is missing.
     ''' </summary>
-    Public Function GetINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As String
+    Public Function GetINI(ByVal Section As String, ByVal KeyName As String, ByVal lpDefault As String, ByVal FileName As String) As String
         Dim buffer As String = ""
         ' LSet pads the string to 256 characters, giving the API a writable buffer of that length.
         ' Values longer than 255 characters come back cut short.
         buffer = LSet(buffer, 256)
-        GetPrivateProfileString(Section, AppName, lpDefault, buffer, Len(buffer), FileName)
+        GetPrivateProfileString(Section, KeyName, lpDefault, buffer, Len(buffer), FileName)
         ' The API ends the value with Chr(0); everything before the first one is the value. If the
         ' key is missing, lpDefault is copied in instead.
         GetINI = Strings.Left(buffer, InStr(buffer, Chr(0)) - 1)
@@ -29,8 +29,8 @@ Public Class Form1
     ''' Writes one key, creating the file and section if needed. The API result is nonzero on
     ''' success.
     ''' </summary>
-    Public Function WriteINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As Long
-        WriteINI = WritePrivateProfileString(Section, AppName, lpDefault, FileName)
+    Public Function WriteINI(ByVal Section As String, ByVal KeyName As String, ByVal Value As String, ByVal FileName As String) As Long
+        WriteINI = WritePrivateProfileString(Section, KeyName, Value, FileName)
     End Function
 
     ''' <summary>
@@ -77,18 +77,18 @@ Public Class Form1
 
         ToolStripComboBox1.Text = "宋体"
 
-        Dim SetupDir As String
-        SetupDir = Application.StartupPath & "\Setup.ini"
+        Dim SetupFile As String
+        SetupFile = Application.StartupPath & "\Setup.ini"
 
         ' GetINI returns text that is converted implicitly to the property type, so a non-numeric
         ' value in Setup.ini throws here. Width and Height are set first because the default Left
         ' and Top centre the window using them.
-        Me.Width = GetINI("ZalraTec", "Width", "670", SetupDir)
-        Me.Height = GetINI("ZalraTec", "Height", "545", SetupDir)
-        Me.Left = GetINI("ZalraTec", "Left", SystemInformation.PrimaryMonitorSize.Width / 2 - Me.Width / 2, SetupDir)
-        Me.Top = GetINI("ZalraTec", "Top", SystemInformation.PrimaryMonitorSize.Height / 2 - Me.Height / 2, SetupDir)
-        Me.Opacity = GetINI("ZalraTec", "Alpha", "1", SetupDir)
-        If GetINI("ZalraTec", "TopMost", "0", SetupDir) = "0" Then
+        Me.Width = GetINI("ZalraTec", "Width", "670", SetupFile)
+        Me.Height = GetINI("ZalraTec", "Height", "545", SetupFile)
+        Me.Left = GetINI("ZalraTec", "Left", SystemInformation.PrimaryMonitorSize.Width / 2 - Me.Width / 2, SetupFile)
+        Me.Top = GetINI("ZalraTec", "Top", SystemInformation.PrimaryMonitorSize.Height / 2 - Me.Height / 2, SetupFile)
+        Me.Opacity = GetINI("ZalraTec", "Alpha", "1", SetupFile)
+        If GetINI("ZalraTec", "TopMost", "0", SetupFile) = "0" Then
             Me.TopMost = False
             ToolStripButton10.Checked = False
         Else
@@ -97,14 +97,14 @@ Public Class Form1
         End If
 
         Dim bk(2) As Integer
-        bk(0) = GetINI("ZalraTec", "BKColorR", "255", SetupDir)
-        bk(1) = GetINI("ZalraTec", "BKColorG", "255", SetupDir)
-        bk(2) = GetINI("ZalraTec", "BKColorB", "255", SetupDir)
+        bk(0) = GetINI("ZalraTec", "BKColorR", "255", SetupFile)
+        bk(1) = GetINI("ZalraTec", "BKColorG", "255", SetupFile)
+        bk(2) = GetINI("ZalraTec", "BKColorB", "255", SetupFile)
         ' The saved background colour and URL detection apply only to the tab selected at
         ' start-up, and on close only that tab's colour is written back.
         rRichTextBox(TabControl1.SelectedIndex).BackColor = Color.FromArgb(bk(0), bk(1), bk(2))
 
-        If GetINI("ZalraTec", "konwUrl", "1", SetupDir) = "1" Then
+        If GetINI("ZalraTec", "konwUrl", "1", SetupFile) = "1" Then
             TMenu_url.Checked = True
             rRichTextBox(TabControl1.SelectedIndex).DetectUrls = True
         Else
@@ -112,7 +112,7 @@ Public Class Form1
             rRichTextBox(TabControl1.SelectedIndex).DetectUrls = False
         End If
 
-        If GetINI("ZalraTec", "Translate", "1", SetupDir) = "1" Then
+        If GetINI("ZalraTec", "Translate", "1", SetupFile) = "1" Then
             TMenu_translate.Checked = True
         Else
             TMenu_translate.Checked = False
@@ -142,22 +142,22 @@ Public Class Form1
 
     Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
-        Dim SetupDir As String
-        SetupDir = Application.StartupPath & "\Setup.ini"
+        Dim SetupFile As String
+        SetupFile = Application.StartupPath & "\Setup.ini"
 
         ' Closed while minimised to the tray, the form has the minimised place and size; the
         ' normal ones are saved instead.
         Dim place As Rectangle = If(Me.WindowState = FormWindowState.Minimized, Me.RestoreBounds, Me.Bounds)
-        WriteINI("ZalraTec", "Width", place.Width, SetupDir)
-        WriteINI("ZalraTec", "Height", place.Height, SetupDir)
-        WriteINI("ZalraTec", "Left", place.Left, SetupDir)
-        WriteINI("ZalraTec", "Top", place.Top, SetupDir)
-        WriteINI("ZalraTec", "Alpha", Me.Opacity, SetupDir)
+        WriteINI("ZalraTec", "Width", place.Width, SetupFile)
+        WriteINI("ZalraTec", "Height", place.Height, SetupFile)
+        WriteINI("ZalraTec", "Left", place.Left, SetupFile)
+        WriteINI("ZalraTec", "Top", place.Top, SetupFile)
+        WriteINI("ZalraTec", "Alpha", Me.Opacity, SetupFile)
         ' Stores the selected tab so getHrtf can reopen it next start.
-        WriteINI("ZalraTec", "LastView", TabControl1.SelectedIndex, SetupDir)
-        Me.WriteINI("ZalraTec", "BKColorR", rRichTextBox(TabControl1.SelectedIndex).BackColor.R, SetupDir)
-        Me.WriteINI("ZalraTec", "BKColorG", rRichTextBox(TabControl1.SelectedIndex).BackColor.G, SetupDir)
-        Me.WriteINI("ZalraTec", "BKColorB", rRichTextBox(TabControl1.SelectedIndex).BackColor.B, SetupDir)
+        WriteINI("ZalraTec", "LastView", TabControl1.SelectedIndex, SetupFile)
+        Me.WriteINI("ZalraTec", "BKColorR", rRichTextBox(TabControl1.SelectedIndex).BackColor.R, SetupFile)
+        Me.WriteINI("ZalraTec", "BKColorG", rRichTextBox(TabControl1.SelectedIndex).BackColor.G, SetupFile)
+        Me.WriteINI("ZalraTec", "BKColorB", rRichTextBox(TabControl1.SelectedIndex).BackColor.B, SetupFile)
 
         Me.NotifyIcon1.Icon = Nothing
         Me.NotifyIcon1.Visible = False
