@@ -182,11 +182,10 @@ Public Class Form1
         ' Tabs follow the NNN prefixes; Linux lists a folder in no set order.
         Array.Sort(noteFiles)
 
-        If (noteFiles.Length - 1) <> -1 Then
+        If noteFiles.Length > 0 Then
             For index As Integer = 0 To noteFiles.Length - 1
 
-                Dim page1 As New RichTextBox
-                rRichTextBox(index) = page1
+                rRichTextBox(index) = New RichTextBox
                 ' Combined with the anchor on all four sides below, the box grows with its tab
                 ' page.
                 rRichTextBox(index).Size = New System.Drawing.Size(646, 455)
@@ -201,7 +200,7 @@ Public Class Form1
                 rRichTextBox(index).Name = pagename
 
                 rRichTextBox(index).AcceptsTab = True
-                rRichTextBox(index).Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+                rRichTextBox(index).Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 rRichTextBox(index).BorderStyle = System.Windows.Forms.BorderStyle.None
                 rRichTextBox(index).ContextMenuStrip = Me.ContextMenuStrip1
                 rRichTextBox(index).EnableAutoDragDrop = True
@@ -221,8 +220,7 @@ Public Class Form1
 
             Next
         Else
-            Dim page1 As New RichTextBox
-            rRichTextBox(0) = page1
+            rRichTextBox(0) = New RichTextBox
             rRichTextBox(0).Size = New System.Drawing.Size(646, 455)
 
             rRichTextBox(0).Location = New System.Drawing.Point(0, 1)
@@ -231,7 +229,7 @@ Public Class Form1
             rRichTextBox(0).Name = pagename
 
             rRichTextBox(0).AcceptsTab = True
-            rRichTextBox(0).Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+            rRichTextBox(0).Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
             rRichTextBox(0).BorderStyle = System.Windows.Forms.BorderStyle.None
             rRichTextBox(0).ContextMenuStrip = Me.ContextMenuStrip1
             rRichTextBox(0).EnableAutoDragDrop = True

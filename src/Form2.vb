@@ -42,8 +42,7 @@ Public Class Form2
         End If
     End Sub
     Private Sub BtFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtFind.Click
-        Dim desc As String
-        Dim desc2 As String
+        Dim reversed As String
 
         ' A backward find that ends at the start of the text leaves i at 0, and Mid starts at 1.
         If RadioButton2.Checked = True And i = 0 Then i = 1
@@ -55,8 +54,8 @@ Public Class Form2
                     Find()
                 Case Else
                     ' Reversing both texts lets InStr find the nearest match before the cursor.
-                    desc = StrReverse(Microsoft.VisualBasic.Left(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, i))
-                    k = InStr(desc, StrReverse(TxtFind.Text), CompareMethod.Binary)
+                    reversed = StrReverse(Microsoft.VisualBasic.Left(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, i))
+                    k = InStr(reversed, StrReverse(TxtFind.Text), CompareMethod.Binary)
                     Find2()
             End Select
         Else
@@ -65,8 +64,8 @@ Public Class Form2
                     k = InStr((Mid(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, i)), TxtFind.Text, CompareMethod.Text)
                     Find()
                 Case Else
-                    desc2 = StrReverse(Microsoft.VisualBasic.Left(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, i))
-                    k = InStr(desc2, StrReverse(TxtFind.Text), CompareMethod.Text)
+                    reversed = StrReverse(Microsoft.VisualBasic.Left(Form1.rRichTextBox(Form1.TabControl1.SelectedIndex).Text, i))
+                    k = InStr(reversed, StrReverse(TxtFind.Text), CompareMethod.Text)
                     Find2()
             End Select
         End If
