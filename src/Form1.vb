@@ -401,10 +401,10 @@ Public Class Form1
                 ' FontStyle is a flag set (Bold 1, Italic 2, Underline 4). Adding works because
                 ' the base value never holds those bits already. For example, turning bold on over
                 ' italic underlined text gives 1 + 2 + 4 = 7. Strikeout is not carried over.
-                newFontStyle = newFontStyle + 2
+                newFontStyle = newFontStyle + FontStyle.Italic
             End If
             If rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Underline = True Then
-                newFontStyle = newFontStyle + 4
+                newFontStyle = newFontStyle + FontStyle.Underline
             End If
             rRichTextBox(TabControl1.SelectedIndex).SelectionFont = New Font(
                            oldFont.FontFamily, oldFont.Size, newFontStyle)
@@ -427,10 +427,10 @@ Public Class Form1
             If rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Bold = True Then
                 ' Same flag arithmetic as in ToolStripButton4_Click, with italic as the toggled
                 ' style.
-                newFontStyle = newFontStyle + 1
+                newFontStyle = newFontStyle + FontStyle.Bold
             End If
             If rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Underline = True Then
-                newFontStyle = newFontStyle + 4
+                newFontStyle = newFontStyle + FontStyle.Underline
             End If
             rRichTextBox(TabControl1.SelectedIndex).SelectionFont = New Font(
                  oldFont.FontFamily, oldFont.Size, newFontStyle)
@@ -453,10 +453,10 @@ Public Class Form1
 
             If rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Bold = True Then
                 ' Same flag arithmetic, with underline as the toggled style.
-                newFontStyle = newFontStyle + 1
+                newFontStyle = newFontStyle + FontStyle.Bold
             End If
             If rRichTextBox(TabControl1.SelectedIndex).SelectionFont.Italic = True Then
-                newFontStyle = newFontStyle + 2
+                newFontStyle = newFontStyle + FontStyle.Italic
             End If
 
             rRichTextBox(TabControl1.SelectedIndex).SelectionFont = New Font(
